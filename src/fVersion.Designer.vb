@@ -36,7 +36,7 @@ Partial Class fVersion
         Me.lblSensor.Font = New System.Drawing.Font("MS UI Gothic", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblSensor.Location = New System.Drawing.Point(10, 66)
         Me.lblSensor.Name = "lblSensor"
-        Me.lblSensor.Size = New System.Drawing.Size(443, 24)
+        Me.lblSensor.Size = New System.Drawing.Size(443, 30)
         Me.lblSensor.TabIndex = 14
         Me.lblSensor.Text = "Compass for Early Observer MEL-E"
         Me.lblSensor.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -46,7 +46,7 @@ Partial Class fVersion
         Me.lblVer.Font = New System.Drawing.Font("MS UI Gothic", 18.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblVer.Location = New System.Drawing.Point(10, 109)
         Me.lblVer.Name = "lblVer"
-        Me.lblVer.Size = New System.Drawing.Size(443, 24)
+        Me.lblVer.Size = New System.Drawing.Size(443, 30)
         Me.lblVer.TabIndex = 13
         Me.lblVer.Text = "lblVer"
         Me.lblVer.TextAlign = System.Drawing.ContentAlignment.MiddleCenter

@@ -95,7 +95,7 @@ Module mApp
     Public Const TypeUNO As Integer = 0
     Public Const TypeQUATTRO As Integer = 1
 
-    Public TypeTeldebexE As Integer
+    Public TypeMelE As Integer
     Public SERIAL_DEBUG As Boolean = False
     Public dbgString As String
 
@@ -180,7 +180,7 @@ Module mApp
     Public GRPPENTHRES As Pen = Pens.Red
 
     Public bAppClose As Boolean = False
-    Public teldebexVer As Integer
+    Public melVer As Integer
 
     ' パラメータ
     Public EDGE_UNO As Integer = 5
@@ -229,7 +229,7 @@ Module mApp
             ' A file can read without error and still lack the TeldebexEAddress line, for example
             ' when it was saved under another culture or a blank line cut the read short. A
             ' Nothing address is treated as the signal to reset everything and rewrite the file.
-            If pSys.TeldebexEAddr Is Nothing Then
+            If pSys.MelEAddr Is Nothing Then
                 SetDefaltValue()
                 AccessDefaultFile(DEFFOLDER & "\" & DEFFILE, True)
             End If
@@ -287,8 +287,8 @@ Module mApp
             Case "ini_MaxEnergy" : str = My.Resources.ini_MaxEnergy
             Case "ini_MaxRMS" : str = My.Resources.ini_MaxRMS
             Case "ini_MaxTime" : str = My.Resources.ini_MaxTime
-            Case "ini_TeldebexEAddress" : str = My.Resources.ini_TeldebexEAddress
-            Case "ini_TeldebexEPort" : str = My.Resources.ini_TeldebexEPort
+            Case "ini_TeldebexEAddress" : str = My.Resources.ini_MelEAddress
+            Case "ini_TeldebexEPort" : str = My.Resources.ini_MelEPort
             Case "ini_NetMask" : str = My.Resources.ini_NetMask
             Case "ini_PcAddress" : str = My.Resources.ini_PcAddress
             Case "ini_SensorCheck" : str = My.Resources.ini_SensorCheck
@@ -462,13 +462,13 @@ Module mApp
                     writer.WriteLine("{0},{1}", GetCulcString("COMNumber", "ini_COMNumber"), pSys.NumCom)
                     writer.WriteLine("{0},{1}", GetCulcString("ConnectIP", "ini_ConnectIP"), ConnectIp)
                     writer.WriteLine("{0},{1}", GetCulcString("ConnectPort", "ini_ConnectPort"), ConnectPort)
-                    writer.WriteLine("{0},{1}", GetCulcString("TeldebexEAddress", "ini_TeldebexEAddress"), pSys.TeldebexEAddr)
-                    writer.WriteLine("{0},{1}", GetCulcString("TeldebexEPort", "ini_TeldebexEPort"), pSys.TeldebexEPort)
+                    writer.WriteLine("{0},{1}", GetCulcString("TeldebexEAddress", "ini_TeldebexEAddress"), pSys.MelEAddr)
+                    writer.WriteLine("{0},{1}", GetCulcString("TeldebexEPort", "ini_TeldebexEPort"), pSys.MelEPort)
                     writer.WriteLine("{0},{1}", GetCulcString("NetMask", "ini_NetMask"), pSys.NetMask)
                     ' This key is passed as "ini_PcAddress" rather than a plain name, so outside
                     ' ja-JP the file holds that literal text. The reader uses the same pair, so
                     ' the key still matches.
-                    writer.WriteLine("{0},{1}", GetCulcString("ini_PcAddress", "ini_PcAddress"), pSys.TeldebexSecPcAddr)
+                    writer.WriteLine("{0},{1}", GetCulcString("ini_PcAddress", "ini_PcAddress"), pSys.MelSecPcAddr)
 
                     writer.WriteLine("{0},{1}", GetCulcString("YGraphUpper", "ini_YGraphUpper"), pSys.YGRAPH(0).ToString())
                     writer.WriteLine("{0},{1}", GetCulcString("YGraphLower", "ini_YGraphLower"), pSys.YGRAPH(1).ToString())
@@ -533,10 +533,10 @@ Module mApp
                             ' and AppInitial replaces every setting with defaults.
                             Case GetCulcString("ConnectIP", "ini_ConnectIP") : ConnectIp = GetIpAddr(item(1))
                             Case GetCulcString("ConnectPort", "ini_ConnectPort") : ConnectPort = item(1)
-                            Case GetCulcString("TeldebexEAddress", "ini_TeldebexEAddress") : pSys.TeldebexEAddr = GetIpAddr(item(1))
-                            Case GetCulcString("TeldebexEPort", "ini_TeldebexEPort") : pSys.TeldebexEPort = item(1)
+                            Case GetCulcString("TeldebexEAddress", "ini_TeldebexEAddress") : pSys.MelEAddr = GetIpAddr(item(1))
+                            Case GetCulcString("TeldebexEPort", "ini_TeldebexEPort") : pSys.MelEPort = item(1)
                             Case GetCulcString("NetMask", "ini_NetMask") : pSys.NetMask = GetIpAddr(item(1))
-                            Case GetCulcString("ini_PcAddress", "ini_PcAddress") : pSys.TeldebexSecPcAddr = GetIpAddr(item(1))
+                            Case GetCulcString("ini_PcAddress", "ini_PcAddress") : pSys.MelSecPcAddr = GetIpAddr(item(1))
                             Case GetCulcString("YGraphUpper", "ini_YGraphUpper") : pSys.YGRAPH(0) = Val(item(1))
                             Case GetCulcString("YGraphLower", "ini_YGraphLower") : pSys.YGRAPH(1) = Val(item(1))
                             ' The file's X graph values are ignored and both are always set to 4,
@@ -580,10 +580,10 @@ Module mApp
         ConnectIp = "192.168.000.100"
         ConnectPort = "10342"
         ' The sensor address and port start as copies of the connect address and port.
-        pSys.TeldebexEAddr = ConnectIp
-        pSys.TeldebexEPort = ConnectPort
+        pSys.MelEAddr = ConnectIp
+        pSys.MelEPort = ConnectPort
         pSys.NetMask = "255.255.255.000"
-        pSys.TeldebexSecPcAddr = "192.168.000.200"
+        pSys.MelSecPcAddr = "192.168.000.200"
 
         pSys.YGRAPH(0) = 0
         pSys.YGRAPH(1) = 1

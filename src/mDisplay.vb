@@ -185,7 +185,7 @@ Module mDisplay
                 ' Any X quantity other than time (4) is a scatter plot of dots. With time on X,
                 ' each point is joined to the previous one.
                 If GCls.GraphArea(area, 1) <> 4 Then
-                    GCls.gArea(area).FillRectangle(mApp.GRPLINE, GCls.XPos(area), GCls.Ymax - GCls.YWorkData, DOTSIZE, DOTSIZE)
+                    GCls.gArea(area).FillRectangle(mApp.GRPLINE, CSng(GCls.XPos(area)), CSng(GCls.Ymax - GCls.YWorkData), DOTSIZE, DOTSIZE)
                 Else
                     ' A new segment starts when x went backwards (the sweep wrapped) or when there
                     ' is no previous point (-1 from DisplayGraph).

@@ -106,5 +106,24 @@ Module mSerial
         End Try
     End Sub
 
+    '計測データを1フレーム読み込む（USB接続時の受信スレッドから呼ばれる）
+    Public Sub ReadSerialPort()
+        Try
+            ' Only the rest of the current frame is read, so later bytes stay for the next frame.
+            SerReadCt += sPort.Read(rdbs, SerReadCt, RxAELEN - SerReadCt)
+        Catch ex As TimeoutException
+            Return
+        Catch ex As Exception
+            Console.WriteLine("ReadSerialPort:" & ex.Message)
+            Return
+        End Try
+        If SerReadCt < RxAELEN Then Return
+        Array.Copy(rdbs, SerBuf, RxAELEN)
+        SerSize = RxAELEN
+        SerReadCt = 0
+        If mApp.fMeasFlag = True Then
+            Call mFpga.GetDataStore()
+        End If
+    End Sub
 
 End Module
