@@ -2,11 +2,11 @@
 ' the program's commands on a loopback UDP address, answers them in the unit's 33-byte reply
 ' format, keeps what is written to it (clock, communication settings, sensor check), and after a
 ' start command sends a measurement frame every interval until a stop command.
-' Start: dotnet run --project stubs/SensorUnit [address] [port]   (default 127.0.0.2 10342)
+' Start: mono stubs/SensorUnit/bin/Debug/net48/SensorUnit.exe [address] [port]   (default 127.0.0.2 10342)
 Imports System.Net
 Imports System.Net.Sockets
 
-Module SensorUnit
+Public Module SensorUnit
     Private Const VERSION As Byte = &H21
     Private ReadOnly IntervalMs() As Integer = {10, 20, 50, 100, 1000, 2000}
 
