@@ -317,7 +317,7 @@ Partial Class fSetting
         Me.Label12.Location = New System.Drawing.Point(139, 71)
         Me.Label12.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label12.Name = "Label12"
-        Me.Label12.Size = New System.Drawing.Size(24, 12)
+        Me.Label12.Size = New System.Drawing.Size(24, 14)
         Me.Label12.TabIndex = 8
         Me.Label12.Text = "mV"
         Me.Label12.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -337,7 +337,7 @@ Partial Class fSetting
         Me.Label1.Location = New System.Drawing.Point(139, 21)
         Me.Label1.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(24, 12)
+        Me.Label1.Size = New System.Drawing.Size(24, 14)
         Me.Label1.TabIndex = 2
         Me.Label1.Text = "mV"
         Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
@@ -368,7 +368,7 @@ Partial Class fSetting
         Me.Label18.Location = New System.Drawing.Point(5, 71)
         Me.Label18.Margin = New System.Windows.Forms.Padding(2, 0, 2, 0)
         Me.Label18.Name = "Label18"
-        Me.Label18.Size = New System.Drawing.Size(56, 12)
+        Me.Label18.Size = New System.Drawing.Size(56, 14)
         Me.Label18.TabIndex = 6
         Me.Label18.Text = "RMS"
         Me.Label18.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -839,7 +839,7 @@ Partial Class fSetting
         '
         Me.Label6.Location = New System.Drawing.Point(251, 23)
         Me.Label6.Name = "Label6"
-        Me.Label6.Size = New System.Drawing.Size(93, 12)
+        Me.Label6.Size = New System.Drawing.Size(93, 14)
         Me.Label6.TabIndex = 5
         Me.Label6.Text = "UDP port number"
         Me.Label6.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -848,7 +848,7 @@ Partial Class fSetting
         '
         Me.Label5.Location = New System.Drawing.Point(22, 48)
         Me.Label5.Name = "Label5"
-        Me.Label5.Size = New System.Drawing.Size(59, 12)
+        Me.Label5.Size = New System.Drawing.Size(59, 14)
         Me.Label5.TabIndex = 7
         Me.Label5.Text = "Net mask"
         Me.Label5.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -897,7 +897,7 @@ Partial Class fSetting
         '
         Me.Label3.Location = New System.Drawing.Point(22, 23)
         Me.Label3.Name = "Label3"
-        Me.Label3.Size = New System.Drawing.Size(59, 12)
+        Me.Label3.Size = New System.Drawing.Size(59, 14)
         Me.Label3.TabIndex = 0
         Me.Label3.Text = "IP address"
         Me.Label3.TextAlign = System.Drawing.ContentAlignment.MiddleRight
@@ -1119,7 +1119,7 @@ Partial Class fSetting
         '
         Me.Label14.Location = New System.Drawing.Point(22, 23)
         Me.Label14.Name = "Label14"
-        Me.Label14.Size = New System.Drawing.Size(59, 12)
+        Me.Label14.Size = New System.Drawing.Size(59, 14)
         Me.Label14.TabIndex = 0
         Me.Label14.Text = "IP address"
         Me.Label14.TextAlign = System.Drawing.ContentAlignment.MiddleRight

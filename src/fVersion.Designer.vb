@@ -56,7 +56,7 @@ Partial Class fVersion
         Me.lblCopyRight.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblCopyRight.Location = New System.Drawing.Point(10, 207)
         Me.lblCopyRight.Name = "lblCopyRight"
-        Me.lblCopyRight.Size = New System.Drawing.Size(443, 15)
+        Me.lblCopyRight.Size = New System.Drawing.Size(443, 18)
         Me.lblCopyRight.TabIndex = 12
         Me.lblCopyRight.Text = "Copyright(C) 2022-2023"
         Me.lblCopyRight.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
