@@ -98,9 +98,9 @@ Public Class MainWindowTests
         WithMain(Sub(main)
                      Using answers As New MessageAnswers()
                          main.HelpHToolStripMenuItem.PerformClick()
-                         WaitFor(Function() answers.Texts.Count > 0, 2)
                          ' Under Mono no viewer takes the document, so the program reports E101.
-                         Assert.All(answers.Texts, Sub(t) Assert.StartsWith(mApp.ERR_101, t))
+                         Assert.True(WaitFor(Function() answers.Texts.Count > 0))
+                         Assert.StartsWith(mApp.ERR_101, Assert.Single(answers.Texts))
                      End Using
                  End Sub)
     End Sub
