@@ -62,14 +62,15 @@ Public Class clsWiFi
         '-----------------------------------------------------
 
         Try
-            Dim ipc As UdpClient = New UdpClient
-            Dim csp() As String = mApp.ConnectIp.Split(".")
+            Using ipc As UdpClient = New UdpClient
+                Dim csp() As String = mApp.ConnectIp.Split(".")
 
-            Dim detsIP As String =
-                Val(csp(0)).ToString & "." & Val(csp(1)).ToString & "." & Val(csp(2)).ToString & "." & Val(csp(3)).ToString
+                Dim detsIP As String =
+                    Val(csp(0)).ToString & "." & Val(csp(1)).ToString & "." & Val(csp(2)).ToString & "." & Val(csp(3)).ToString
 
-            ipc.Send(bbyte, len, detsIP, Integer.Parse(mApp.ConnectPort))  'UDP送信
-            ipc.Close()
+                ipc.Send(bbyte, len, detsIP, Integer.Parse(mApp.ConnectPort))  'UDP送信
+                ipc.Close()
+            End Using
         Catch ex As Exception
             Console.WriteLine("LanSendStatus" + ex.Message())
         End Try

@@ -2,7 +2,7 @@ Imports System.IO.Ports
 Imports System.Runtime.InteropServices
 
 Public Class FMain
-    Private Declare Auto Function SetThreadExecutionState Lib "kernel32.dll" (ByVal esFlags As Long) As Long
+    Private Declare Auto Function SetThreadExecutionState Lib "kernel32.dll" (ByVal esFlags As Integer) As Integer
 
     Private Enum EXECUTION_STATE As Integer
         ES_SYSTEM_REQUIRED = &H1
@@ -69,7 +69,8 @@ Public Class FMain
         cmbMainCounts.SelectedIndex = mApp.pSys.Cross               'カウントモード
         cmbMainInterval.SelectedIndex = mApp.pSys.TxInterval        '送信間隔
 
-        ' Type 0 has a fixed axis count, so the stored AxisSel is left as it is.
+        ' Type 0 has a fixed axis count. Selecting index 0 also sets AxisSel to 0 through the
+        ' change handler, so its data go under axis 1.
         If mApp.TypeMelE = 0 Then
             cmbMainAxis.SelectedIndex = 0                           '観測軸数固定
         Else
@@ -185,7 +186,7 @@ Public Class FMain
         sel.ShowDialog()
         sel.Dispose()
         ' A negative TypeMelE means no device type was chosen in fSelect.
-        If mApp.TypeMelE < 0 Then Me.Close()
+        If mApp.TypeMelE < 0 Then Me.Close() : Exit Sub
 
         lblStatusAcquire.BackColor = mApp.COLNORMAL               '"#CCCCCC"
         btnStart.Text = sAcquireButton
@@ -520,6 +521,7 @@ Public Class FMain
 
         fm.Mess = mess
         fm.Button1.Visible = btn
+        fm.fBtn = btn
         Me.msgButton = btnsel
         ' sel True shows the message modeless and returns at once. Otherwise this blocks until the
         ' dialog closes, and messflag stays False.
@@ -529,6 +531,7 @@ Public Class FMain
             fm.Refresh()
         Else
             fm.ShowDialog()
+            fm.Dispose()
             messflag = False
         End If
         Application.DoEvents()
@@ -620,9 +623,11 @@ Public Class FMain
             ' the probe command.
             Select Case (mSerial.SerBuf(0) And &H7F)
                 Case &H70                                       'EEPROM WRITE COMPLITE
-                    ' An EEPROM-write reply is read to its 33-byte end in one Read and then
-                    ' dropped.
-                    SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, 33 - mSerial.SerSize)
+                    ' An EEPROM-write reply is read to its 33-byte end, however many reads
+                    ' that takes, and then dropped.
+                    Do While mSerial.SerSize < 33
+                        mSerial.SerSize += SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, 33 - mSerial.SerSize)
+                    Loop
                     Exit Sub
                 Case &H10, &H12, &H20, &H50, &H52, &H60, &H72
                     Do

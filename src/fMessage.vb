@@ -1,9 +1,11 @@
 ''' <summary>
 ''' Message dialog that reports which button closed it through FMain.msgRet and clears
-''' FMain.messflag. Set Mess, fTop and fLeft before showing it, because Load reads them.
+''' FMain.messflag. Set Mess, fTop, fLeft and fBtn before showing it, because Load reads them.
 ''' </summary>
 Public Class fMessage
 	Public Mess As String
+	' Whether OK is shown. Load reads this, because a button reports itself hidden until the form is.
+	Public fBtn As Boolean = True
 	Public fTop As Integer
 	Public fLeft As Integer
 
@@ -17,15 +19,16 @@ Public Class fMessage
 		Me.Left = fLeft
 		Label1.Text = Mess
 
-		' Widens the form when the label runs past it. For example, a label at 20 with width 500
-		' ends at 520, which is beyond 454 + 30, so the width becomes 550.
-		If Label1.Left + Label1.Width > Me.Width + 30 Then
+		' Widens the form when the label comes within 30 pixels of its edge or runs past it. For
+		' example, a label at 20 with width 500 ends at 520, which is beyond 454 - 30, so the width
+		' becomes 550.
+		If Label1.Left + Label1.Width > Me.Width - 30 Then
 			Me.Width = Label1.Left + Label1.Width + 30
 		End If
 
 		'応答をセット（キャンセル以外）
 		FMain.msgRet = 0
-		If Button1.Visible = True Then
+		If fBtn = True Then
 
 			' Only a msgButton value of 1 shows Cancel. Every other value leaves OK alone.
 			Select Case FMain.msgButton

@@ -474,9 +474,10 @@ Public Class fSetting
             mApp.pSys.Connect = 1
         End If
 
-        ' Requests the device clock, then waits at most 2 seconds. It stops early once melVer is
-        ' nonzero, which may already be true from an earlier reply.
+        ' Requests the device clock, then waits at most 2 seconds. melVer is zeroed first, so it
+        ' stops early only once this reply sets it.
         If mApp.TypeMelE = 0 Then
+            mApp.melVer = 0
             btnTimeRx.PerformClick()
             pcTime = Now.AddSeconds(2)
             Do
@@ -608,15 +609,14 @@ Public Class fSetting
         Dim m As Double
         Dim l As Double
         m = 0
-        ' The range is 1000 to 2147483647. The value is shown in one-digit exponent form, so
-        ' 123456789 is stored but shown as 1e+008. Leaving the box again stores the shown
-        ' 100000000.
+        ' The range is 1000 to 2147483647. The value is shown in exponent form with all its
+        ' digits, so 123456789 is shown as 1.23456789e+008 and 100000000 as 1e+008.
         If DirectCast(sender, TextBox).Name.IndexOf("txtMax") >= 0 Then m = 1000
         l = Val(DirectCast(sender, TextBox).Text)
         If l < m Then l = m
         If l > 2147483647 Then l = 2147483647
         '補正した値を表示
-        DirectCast(sender, TextBox).Text = l.ToString("e0")
+        DirectCast(sender, TextBox).Text = l.ToString("0.#########e+000")
         With DirectCast(sender, TextBox)
             '補完した値をメモリに書き込み
             If .Name.IndexOf("txtMaxEng") >= 0 Then          '最大分布値:エネルギー

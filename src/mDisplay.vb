@@ -8,8 +8,8 @@ Module mDisplay
     Dim lastxdmy(mApp.AREA_MAX) As Double
     ''' <summary>
     ''' Sets up both bitmaps and scales, then runs a background reader task and pumps UI messages
-    ''' until stopFlag becomes nonzero. On exit it writes any buffered CSV text to LastFileName and
-    ''' clears fMeasFlag, which ends the reader loop.
+    ''' until stopFlag becomes nonzero. On exit it clears fMeasFlag, which ends the reader loop,
+    ''' waits for the reader, and writes any buffered CSV text to LastFileName.
     ''' </summary>
     Public Sub DisplayGraph(ByRef pUpper As PictureBox, ByRef pLower As PictureBox)
         Dim workTime As DateTime
@@ -104,6 +104,10 @@ Module mDisplay
             Application.DoEvents()
             mApp.fDatBrk = False
         Loop
+        ' The reader is ended and waited for first, so that it adds no line after the write. WaitAny
+        ' does not rethrow what may have stopped the reader.
+        mApp.fMeasFlag = False
+        Task.WaitAny(thd)
         ' DataSave writes only past 30000 characters or after 10 seconds, so lines still in memory
         ' are written here.
         If mApp.DataSaveFlag AndAlso mApp.datstr <> "" Then
@@ -112,7 +116,6 @@ Module mDisplay
             End Using
             mApp.datstr = ""
         End If
-        mApp.fMeasFlag = False
         mApp.stopFlag = 0
     End Sub
     ''' <summary>

@@ -317,6 +317,7 @@ Module mFpga
         ' DisplayGraph writes any leftover buffer to this file when measuring stops.
         LastFileName = filename
 
+        L1 = datstr.Length
         Try
             datstr = datstr + rTime + ","
             datstr = datstr + rAmp.ToString() + ","
@@ -343,6 +344,8 @@ Module mFpga
             End If
         Catch e As Exception
             Console.WriteLine("DataSave" & e.Message)
+            ' A line left unfinished is dropped, so that the next line does not run into it.
+            If Not datstr.EndsWith(vbCrLf) Then datstr = datstr.Remove(L1)
         End Try
 
         ' This counts the line even when building it threw.

@@ -54,6 +54,7 @@ Module mSerial
         Dim pv(GRAPH_MAX) As Double
         '2020/12/22 上位から呼ばれるので
         If IsNothing(sPort) Then
+            sPort = New SerialPort
         Else
             If sPort.IsOpen Then
                 ' An open port already on the chosen name and rate is reused without clearing its

@@ -47,6 +47,17 @@ Public Class FrameAndResourceTests
     End Sub
 
     <Fact>
+    Public Sub Job6_SerialOpenWithoutPortObjectReportsFailure()
+        mSerial.sPort = Nothing
+        mApp.pSys.NumCom = "/nonexistent/ttyCOMPASS"
+        Using answers As New MessageAnswers()
+            Assert.False(mSerial.SerialPortOpen())
+            Assert.Single(answers.Texts)
+        End Using
+        Global.COMPASS.My.MyProject.Forms.FMain.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub EveryJapaneseStringPresent_SettingsKeysDistinct()
         Dim props = GetType(Global.COMPASS.My.Resources.Resources).GetProperties().Where(Function(p) p.PropertyType Is GetType(String))
         Assert.Equal(166, props.Count())

@@ -66,6 +66,8 @@ Public Class MainWindowTests
         Dim lines As String() = File.ReadAllLines(csv)
         Assert.StartsWith("Time(h:mm:ss.000),Amplitude(mV),Energy", lines(0))
         Assert.True(lines.Length >= 4)
+        ' Every line built up to the stop reaches the file.
+        Assert.Equal(mApp.fLineCt, lines.Length - 1)
         Assert.Matches("^\d\d:\d\d:\d\d\.\d{3},\d+,\d+,\d+,\d+,\d+,10,OK,OK,", lines(1))
     End Sub
 

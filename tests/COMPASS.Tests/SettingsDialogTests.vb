@@ -42,6 +42,19 @@ Public Class SettingsDialogTests
 
     <Fact>
     Public Sub Job11_CommunicationSettingsWrittenWithConfirmationAndReadBack()
+        ' The confirmation offers Cancel, and Cancel sends nothing.
+        Dim cancelShown As Boolean
+        WithMain(Sub(main) InSettings(main, Sub(s)
+                                                WhenOpen(Of fMessage)(Sub(m)
+                                                                          cancelShown = m.Button2.Visible
+                                                                          CType(If(cancelShown, m.Button2, m.Button1), Button).PerformClick()
+                                                                      End Sub)
+                                                Using log As New ConsoleLog()
+                                                    s.btnComm1Tx.PerformClick()
+                                                    Assert.DoesNotContain("送信(23) 50", log.ToString())
+                                                End Using
+                                            End Sub))
+        Assert.True(cancelShown)
         Using answers As New MessageAnswers()
             WithMain(Sub(main) InSettings(main, Sub(s)
                                                     s.txtnIp4.Text = "77"
