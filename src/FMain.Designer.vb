@@ -30,9 +30,9 @@ Partial Class FMain
         Me.FileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ExitToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.SettingToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VersionVToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.HelpHToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.VersionVToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ManualToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.VersionToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.lblUpTitle = New System.Windows.Forms.Label()
         Me.lblLoTitle = New System.Windows.Forms.Label()
         Me.Label41 = New System.Windows.Forms.Label()
@@ -103,7 +103,7 @@ Partial Class FMain
         '
         resources.ApplyResources(Me.MenuStrip1, "MenuStrip1")
         Me.MenuStrip1.ImageScalingSize = New System.Drawing.Size(24, 24)
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.SettingToolStripMenuItem, Me.VersionVToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.SettingToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Name = "MenuStrip1"
         '
         'FileToolStripMenuItem
@@ -122,21 +122,21 @@ Partial Class FMain
         Me.SettingToolStripMenuItem.Name = "SettingToolStripMenuItem"
         resources.ApplyResources(Me.SettingToolStripMenuItem, "SettingToolStripMenuItem")
         '
-        'VersionVToolStripMenuItem
+        'HelpToolStripMenuItem
         '
-        Me.VersionVToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HelpHToolStripMenuItem, Me.VersionVToolStripMenuItem1})
-        Me.VersionVToolStripMenuItem.Name = "VersionVToolStripMenuItem"
-        resources.ApplyResources(Me.VersionVToolStripMenuItem, "VersionVToolStripMenuItem")
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ManualToolStripMenuItem, Me.VersionToolStripMenuItem})
+        Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
+        resources.ApplyResources(Me.HelpToolStripMenuItem, "HelpToolStripMenuItem")
         '
-        'HelpHToolStripMenuItem
+        'ManualToolStripMenuItem
         '
-        Me.HelpHToolStripMenuItem.Name = "HelpHToolStripMenuItem"
-        resources.ApplyResources(Me.HelpHToolStripMenuItem, "HelpHToolStripMenuItem")
+        Me.ManualToolStripMenuItem.Name = "ManualToolStripMenuItem"
+        resources.ApplyResources(Me.ManualToolStripMenuItem, "ManualToolStripMenuItem")
         '
-        'VersionVToolStripMenuItem1
+        'VersionToolStripMenuItem
         '
-        Me.VersionVToolStripMenuItem1.Name = "VersionVToolStripMenuItem1"
-        resources.ApplyResources(Me.VersionVToolStripMenuItem1, "VersionVToolStripMenuItem1")
+        Me.VersionToolStripMenuItem.Name = "VersionToolStripMenuItem"
+        resources.ApplyResources(Me.VersionToolStripMenuItem, "VersionToolStripMenuItem")
         '
         'lblUpTitle
         '
@@ -453,12 +453,12 @@ Partial Class FMain
     Friend WithEvents lblUpXTitle As Label
     Friend WithEvents GroupBox1 As GroupBox
     Friend WithEvents lblStatusAcquire As Label
-    Friend WithEvents VersionVToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents HelpToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents GroupBox2 As GroupBox
     Friend WithEvents btnStart As Button
     Friend WithEvents chkDataSave As CheckBox
-    Friend WithEvents HelpHToolStripMenuItem As ToolStripMenuItem
-    Friend WithEvents VersionVToolStripMenuItem1 As ToolStripMenuItem
+    Friend WithEvents ManualToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents VersionToolStripMenuItem As ToolStripMenuItem
     Friend WithEvents Timer1 As Timer
     Friend WithEvents grpMenu As GroupBox
     Friend WithEvents Label4 As Label

@@ -31,9 +31,9 @@ Public Class FMain
         FileToolStripMenuItem.Text = mApp.GetCulcString("File (&F)", "menu_file")
         ExitToolStripMenuItem.Text = mApp.GetCulcString("Exit (&X)", "menu_exit")
         SettingToolStripMenuItem.Text = mApp.GetCulcString("Setting (&S)", "menu_settei")
-        VersionVToolStripMenuItem.Text = mApp.GetCulcString("Help (&H)", "menu_help")
-        HelpHToolStripMenuItem.Text = mApp.GetCulcString("Manual (&U)", "menu_manual")
-        VersionVToolStripMenuItem1.Text = mApp.GetCulcString("Version (&V)", "menu_ver")
+        HelpToolStripMenuItem.Text = mApp.GetCulcString("Help (&H)", "menu_help")
+        ManualToolStripMenuItem.Text = mApp.GetCulcString("Manual (&U)", "menu_manual")
+        VersionToolStripMenuItem.Text = mApp.GetCulcString("Version (&V)", "menu_ver")
         GroupBox1.Text = mApp.GetCulcString("Measurement information", "main_meas_info")
         lblStatusAcquire.Text = mApp.GetCulcString("During measurement", "main_info_text")
         Label2.Text = mApp.GetCulcString("Elapsed time", "main_elapsed")
@@ -280,7 +280,7 @@ Public Class FMain
 
         Select Case e.KeyCode
             Case Keys.F1
-                Me.HelpHToolStripMenuItem.PerformClick()
+                Me.ManualToolStripMenuItem.PerformClick()
             Case Else
         End Select
 
@@ -336,7 +336,7 @@ Public Class FMain
 
                 FileToolStripMenuItem.Enabled = False
                 SettingToolStripMenuItem.Enabled = False
-                VersionVToolStripMenuItem.Enabled = False
+                HelpToolStripMenuItem.Enabled = False
                 chkDataSave.Enabled = False
                 grpMenu.Enabled = False
 
@@ -393,7 +393,7 @@ Public Class FMain
 
     End Sub
 
-    Private Sub HelpHToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpHToolStripMenuItem.Click
+    Private Sub ManualToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ManualToolStripMenuItem.Click
         ' Settings are stored first so that panel edits are kept before the viewer opens.
         Me.ItemStore()
 
@@ -407,7 +407,7 @@ Public Class FMain
     End Sub
 
 
-    Private Sub VersionVToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles VersionVToolStripMenuItem1.Click
+    Private Sub VersionToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VersionToolStripMenuItem.Click
 
         Dim ver As New fVersion
         ver.ShowDialog()
@@ -472,7 +472,7 @@ Public Class FMain
 
         FileToolStripMenuItem.Enabled = True
         SettingToolStripMenuItem.Enabled = True
-        VersionVToolStripMenuItem.Enabled = True
+        HelpToolStripMenuItem.Enabled = True
         cmbMainGain.Enabled = True
         nudMainThreshold.Enabled = True
         grpMenu.Enabled = True

@@ -99,7 +99,7 @@ Public Class MainWindowTests
         Assert.StartsWith("%PDF", File.ReadAllText(manual))
         WithMain(Sub(main)
                      Using answers As New MessageAnswers()
-                         main.HelpHToolStripMenuItem.PerformClick()
+                         main.ManualToolStripMenuItem.PerformClick()
                          ' Under Mono no viewer takes the document, so the program reports E101.
                          Assert.True(WaitFor(Function() answers.Texts.Count > 0))
                          Assert.StartsWith(mApp.ERR_101, Assert.Single(answers.Texts))
@@ -115,7 +115,7 @@ Public Class MainWindowTests
                                                shown = v.lblVer.Text
                                                Raise(v.lblVer, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 3, 3, 0))
                                            End Sub)
-                     main.VersionVToolStripMenuItem1.PerformClick()
+                     main.VersionToolStripMenuItem.PerformClick()
                      Assert.Empty(Application.OpenForms.OfType(Of fVersion)())
                  End Sub)
         Dim version = GetType(FMain).Assembly.GetCustomAttributes(GetType(Reflection.AssemblyInformationalVersionAttribute), False)
