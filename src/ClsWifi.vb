@@ -65,10 +65,10 @@ Public Class clsWiFi
             Using ipc As UdpClient = New UdpClient
                 Dim csp() As String = mApp.ConnectIp.Split(".")
 
-                Dim detsIP As String =
+                Dim destIP As String =
                     Val(csp(0)).ToString & "." & Val(csp(1)).ToString & "." & Val(csp(2)).ToString & "." & Val(csp(3)).ToString
 
-                ipc.Send(bbyte, len, detsIP, Integer.Parse(mApp.ConnectPort))  'UDP送信
+                ipc.Send(bbyte, len, destIP, Integer.Parse(mApp.ConnectPort))  'UDP送信
                 ipc.Close()
             End Using
         Catch ex As Exception

@@ -379,12 +379,12 @@ Public Class FMain
 
         ' Current panel values are stored before the settings dialog opens. PannelReset afterwards
         ' rebuilds the lists and reloads the controls from pSys.
-        Dim shoso As New fSetting
+        Dim setting As New fSetting
         mApp.iniflag = True
         Me.ItemStore()
 
-        shoso.ShowDialog()
-        shoso.Dispose()
+        setting.ShowDialog()
+        setting.Dispose()
 
         Me.PannelReset()
 

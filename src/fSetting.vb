@@ -167,7 +167,7 @@ Public Class fSetting
             ' The flag is cleared before decoding so the receiver can flag the next frame,
             ' including the reply to the chained comm-setting-2 read.
             mSerial.SerInf = False
-            ' Every reply carries the version at byte 31. BtnCANCEL_Click waits for melVer to
+            ' Every reply carries the version at byte 31. BtnClose_Click waits for melVer to
             ' become nonzero.
             mApp.melVer = mSerial.SerBuf(31)
             txtRxLog.Clear()
@@ -422,7 +422,7 @@ Public Class fSetting
     ''' Connect is updated from the radio buttons even if the file dialog is cancelled. Only OK
     ''' writes the file.
     ''' </summary>
-    Private Sub BtnOK_Click(sender As Object, e As EventArgs) Handles btnSave.Click
+    Private Sub BtnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
 
         Dim sFileRef As SaveFileDialog
         sFileRef = New SaveFileDialog
@@ -463,7 +463,7 @@ Public Class fSetting
     End Sub
 
 
-    Private Sub BtnCANCEL_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+    Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
 
         Dim pcTime As DateTime
         Dim PrsTime As DateTime
