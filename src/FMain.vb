@@ -71,7 +71,7 @@ Public Class FMain
 
         ' Type 0 has a fixed axis count. Selecting index 0 also sets AxisSel to 0 through the
         ' change handler, so its data go under axis 1.
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
             cmbMainAxis.SelectedIndex = 0                           '観測軸数固定
         Else
             cmbMainAxis.SelectedIndex = mApp.pSys.AxisSel           '観測軸数
@@ -88,7 +88,7 @@ Public Class FMain
         mApp.pSys.Threshold = CInt(nudMainThreshold.Value)          '振幅しきい値
         mApp.pSys.Cross = cmbMainCounts.SelectedIndex               'カウントモード
         mApp.pSys.TxInterval = cmbMainInterval.SelectedIndex        '送信間隔
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
         Else
             mApp.pSys.AxisSel = cmbMainAxis.SelectedIndex           '観測軸数
         End If
@@ -115,7 +115,7 @@ Public Class FMain
         cmbMainInterval.Items.Add("50ms")
         cmbMainInterval.Items.Add("100ms")
 
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
             System.Console.WriteLine("Type Uno")
             Me.lblMainAxies.Visible = False                         '観測軸数固定
             Me.cmbMainAxis.Visible = False
@@ -137,7 +137,7 @@ Public Class FMain
                 Me.nudMainApportion.Visible = False
                 mApp.MAXEDGE = mApp.EDGE_UNO - 2
             End If
-        ElseIf mApp.TypeMelE = 1 Then
+        ElseIf mApp.TypeMelE = mApp.TypeQUATTRO Then
             System.Console.WriteLine("Type Quattro")
             Me.lblMainApport.Visible = False
             Me.nudMainApportion.Visible = False
@@ -199,13 +199,13 @@ Public Class FMain
         'WiFiの接続探索
 
         mSerial.LoadComName()
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
             Array.Clear(mSerial.SerBuf, 0, mSerial.SerBuf.Length)
             mFpga.ClearBuffer(mApp.pSys.txBuf)
             ' The probe command is EC_TIME with the top bit set. Its checksum sits at index 22.
             mApp.pSys.txBuf(0) = mApp.pSys.EC_TIME Or &H80
-            mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
-            If mApp.pSys.Connect = 0 Then
+            mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+            If mApp.pSys.Connect = ECON.USB Then
                 mSerial.COMSet()
                 Try
                     mSerial.sPort.Open()
@@ -226,7 +226,7 @@ Public Class FMain
             ' is called again on every pass.
             Dim stime As DateTime = Now.AddSeconds(2)
             Do
-                If mApp.pSys.Connect = 1 Then
+                If mApp.pSys.Connect = ECON.LAN Then
                     mApp.WiFiUnit.openWiFi()                                'WiFi 存在確認
                 End If
                 If stime.Ticks < Now.Ticks Then
@@ -312,7 +312,7 @@ Public Class FMain
             ' gives 255.
             mApp.pSys.txBuf(9) = CByte(CByte(mApp.pSys.Threshold * 127 / 99.0) Or &H80)
             Dim st As Integer
-            If mApp.TypeMelE = 0 Then       '観測軸数固定
+            If mApp.TypeMelE = mApp.TypeUNO Then       '観測軸数固定
                 st = 0
             Else
                 st = mApp.pSys.AxisSel
@@ -361,7 +361,7 @@ Public Class FMain
             mFpga.ClearBuffer(mApp.pSys.txBuf)
             '計測中断
             mApp.pSys.txBuf(0) = mApp.pSys.EC_STOP
-            mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+            mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
             mFpga.SendCommand(mApp.TxAELEN)
             If mApp.SERIAL_DEBUG Then
                 mApp.logSw.Close()
@@ -460,7 +460,7 @@ Public Class FMain
         Loop
 
         Select Case mApp.pSys.Connect
-            Case 1
+            Case ECON.LAN
                 mApp.WiFiUnit.closeWiFi()
             Case Else
                 If mSerial.sPort.IsOpen Then
@@ -622,22 +622,22 @@ Public Class FMain
             ' The low 7 bits are the reply code. The top bit is ignored, matching the bit set on
             ' the probe command.
             Select Case (mSerial.SerBuf(0) And &H7F)
-                Case &H70                                       'EEPROM WRITE COMPLITE
+                Case mApp.pSys.EC_START                         'EEPROM WRITE COMPLITE
                     ' An EEPROM-write reply is read to its 33-byte end, however many reads
                     ' that takes, and then dropped.
-                    Do While mSerial.SerSize < 33
-                        mSerial.SerSize += SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, 33 - mSerial.SerSize)
+                    Do While mSerial.SerSize < mApp.RxAELEN
+                        mSerial.SerSize += SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, mApp.RxAELEN - mSerial.SerSize)
                     Loop
                     Exit Sub
-                Case &H10, &H12, &H20, &H50, &H52, &H60, &H72
+                Case mApp.pSys.EC_OFFSET, mApp.pSys.EC_SAVE, mApp.pSys.EC_SENSOR, mApp.pSys.EC_COMM1, mApp.pSys.EC_COMM2, mApp.pSys.EC_TIME, mApp.pSys.EC_STOP
                     Do
-                        len = SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, 33 - mSerial.SerSize)
+                        len = SerialPort1.Read(mSerial.SerBuf, mSerial.SerSize, mApp.RxAELEN - mSerial.SerSize)
                         If len > 0 Then
                             st = Now
                             mSerial.SerSize = mSerial.SerSize + len
                             ' More than 32 bytes means the full 33-byte frame is in. Byte 31 holds
                             ' the device version read into melVer.
-                            If mSerial.SerSize > 32 Then
+                            If mSerial.SerSize > mApp.pSys.RXLENGTH Then
                                 mSerial.SerInf = True
                                 mApp.melVer = mSerial.SerBuf(31)
                                 Exit Do

@@ -18,12 +18,12 @@ Public Class fSelect
 	Private Sub BtnUno_Click(sender As Object, e As EventArgs) Handles btnUno.Click
 		' TypeMelE is 0 for Uno, 1 for Quattro and -1 for exit. Closing with the title bar leaves
 		' it unchanged.
-		mApp.TypeMelE = 0
+		mApp.TypeMelE = mApp.TypeUNO
 		Me.Close()
 	End Sub
 
 	Private Sub BtnQuattro_Click(sender As Object, e As EventArgs) Handles btnQuattro.Click
-		mApp.TypeMelE = 1
+		mApp.TypeMelE = mApp.TypeQUATTRO
 		Me.Close()
 	End Sub
 

@@ -104,10 +104,10 @@ Public Class fSetting
     ''' </summary>
     Private Sub Setting_Load(sender As Object, e As EventArgs) Handles Me.Load
         SetLanguage()
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
             lblAxis.Visible = False
             cmbAxis.Visible = False
-        ElseIf mApp.TypeMelE = 1 Then    'WiFiモードの時
+        ElseIf mApp.TypeMelE = mApp.TypeQUATTRO Then    'WiFiモードの時
         End If
 
         ' The clock fields start from the PC clock.
@@ -123,7 +123,7 @@ Public Class fSetting
         ' iniflag is True only while the controls are filled from the stored settings.
         mApp.iniflag = True
         DisplayItem()
-        If mApp.pSys.Connect = 1 Then
+        If mApp.pSys.Connect = ECON.LAN Then
             mApp.WiFiUnit.openWiFi()
         End If
         ' Discards any reply received before the dialog opened, so the first tick does not decode
@@ -158,7 +158,7 @@ Public Class fSetting
         ' Otherwise SerInf stays set and the frame is handled on a later tick.
         If FMain.btnStart.Text <> FMain.sAcquireButton Then Exit Sub
 
-        If mApp.pSys.Connect = 1 Then mApp.WiFiUnit.openWiFi()
+        If mApp.pSys.Connect = ECON.LAN Then mApp.WiFiUnit.openWiFi()
         ' During a measurement, incoming frames are dropped by clearing the flag without decoding
         ' them.
         If mApp.fMeasFlag Then
@@ -181,7 +181,7 @@ Public Class fSetting
             ' The &H7F mask drops the &H80 read flag that the Confirm buttons set. A reply to a
             ' write and a reply to a read of the same command therefore land in the same case.
             Select Case mSerial.SerBuf(0) And &H7F          'コマンドコードの判断
-                Case &H70                                   '計測開始
+                Case mApp.pSys.EC_START                     '計測開始
                     z = mApp.GetCulcString("Measurement start response", "rcv_start") & vbCrLf    '計測開始応答
                     z &= String.Format("{0}{1}", mApp.GetCulcString("Measurement mode :", "rcv_start_l1"), mSerial.SerBuf(24).ToString("X2")) & vbCrLf                          '計測開始応答Measurement mode
                     z &= String.Format("{0}{1}", mApp.GetCulcString("AlarmY           :", "rcv_start_l2"), mSerial.SerBuf(25).ToString("X2")) & vbCrLf                              'AlarmY           :
@@ -191,10 +191,10 @@ Public Class fSetting
                     z &= String.Format("{0}{1}", mApp.GetCulcString("HPF&GAIN         :", "rcv_start_l6"), mSerial.SerBuf(29).ToString("X2")) & vbCrLf                      'HPF&GAIN         :
                     z &= String.Format("{0}{1}", mApp.GetCulcString("Threshold        :", "rcv_start_l7"), mSerial.SerBuf(30).ToString("X2")) & vbCrLf                      'Threshold        :
                     z &= String.Format("{0}{1}", mApp.GetCulcString("Version          :", "rcv_start_l8"), mSerial.SerBuf(31).ToString("X2")) & vbCrLf                      'Version          :
-                Case &H72                                   '計測停止
+                Case mApp.pSys.EC_STOP                      '計測停止
                     z = mApp.GetCulcString("Measurement stop response", "rcv_stop") & vbCrLf              '計測停止応答
                     z &= String.Format("{0}{1}", mApp.GetCulcString("Version:", "rcv_stop_l8"), mSerial.SerBuf(31).ToString("X2")) & vbCrLf       'Version:
-                Case &H60                                   '時刻設定
+                Case mApp.pSys.EC_TIME                      '時刻設定
                     z = mApp.GetCulcString("Time response", "rcv_time") & vbCrLf                     '時刻設定応答
                     ' The year byte counts from 2000, so a byte of 24 prints as 2024. The fields
                     ' sit on odd bytes 3 to 15, where BtnTimeTx_Click writes them.
@@ -207,7 +207,7 @@ Public Class fSetting
                     ' The weekday is read as a 16-bit value from bytes 8 and 9.
                     z &= mApp.GetCulcString("Day of week:", "rcv_time_day") & (mSerial.SerBuf(8) * 256 + mSerial.SerBuf(9)).ToString & vbCrLf               'Day of week:
                     z &= String.Format("{0}{1}", mApp.GetCulcString("Version:", "rcv_time_l8"), mSerial.SerBuf(31).ToString("X2")) & vbCrLf             'Version:
-                Case &H50                                   '通信設定1
+                Case mApp.pSys.EC_COMM1                     '通信設定1
                     z = ""
                     ' txBuf(0) still equals plain EC_COMM1 only after BtnComm1Tx_Click. A read
                     ' sends EC_COMM1 Or &H80, so it takes the Else branch, which chains the
@@ -233,24 +233,24 @@ Public Class fSetting
                         m &= String.Format(" {0} {1}", mApp.GetCulcString("MEL-E Port number:", "rcv_com1_mes4"), mSerial.SerBuf(18) * 256 + mSerial.SerBuf(19)) & vbCrLf                            'MEL-E PortNo:
                         m &= mApp.GetCulcString("Disconnect the PC connection cable and turn the power of MEL-E off / on.", "rcv_com1_mes5")           'PC接続ケーブルを抜き、MEL-Eの電源をOFF/ONしてください。
                         FMain.OpenMess(m, 0, 0, False, True, 0)
-                        ' Zeroing the command byte stops a later &H50 or &H52 reply from being
-                        ' reported as a write acknowledgement again.
+                        ' Zeroing the command byte stops a later EC_COMM1 or EC_COMM2 reply from
+                        ' being reported as a write acknowledgement again.
                         mApp.pSys.txBuf(0) = 0
                     Else
                         ' The comm-setting-1 reply is copied to BakSerBuf because SerBuf is
-                        ' overwritten by the comm-setting-2 reply. The &H52 case prints both from
-                        ' there.
+                        ' overwritten by the comm-setting-2 reply. The EC_COMM2 case prints both
+                        ' from there.
                         For l = 0 To 64                    '元のバッファに保存
                             BakSerBuf(l) = mSerial.SerBuf(l)
                         Next
                         ' This sends the comm-setting-2 read at once. z stays empty, so the log is
-                        ' blank until the &H52 reply arrives.
+                        ' blank until the EC_COMM2 reply arrives.
                         mFpga.ClearBuffer(mApp.pSys.txBuf)
                         mApp.pSys.txBuf(0) = mApp.pSys.EC_COMM2 Or &H80
-                        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+                        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
                         CommandOut(mApp.TxAELEN)
                     End If
-                Case &H52                                   '通信設定2
+                Case mApp.pSys.EC_COMM2                     '通信設定2
                     If mApp.pSys.txBuf(0) = mApp.pSys.EC_COMM2 Then
                         z = mApp.GetCulcString("Communication setting 2 response (MELSEC/PC side)", "rcv_com2") & vbCrLf                                       '通信設定2応答(MELSEC/PC側)
                         z &= mApp.GetCulcString("IP address :", "rcv_com2_ip") & (mSerial.SerBuf(2) * 256 + mSerial.SerBuf(3)).ToString("D3") & "."       'IPアドレス
@@ -265,8 +265,8 @@ Public Class fSetting
                         FMain.OpenMess(m, 0, 0, False, True, 0)
                         mApp.pSys.txBuf(0) = 0
                     Else
-                        ' This is the second half of the read chained from the &H50 case, so the
-                        ' saved comm-setting-1 values are printed before this reply.
+                        ' This is the second half of the read chained from the EC_COMM1 case, so
+                        ' the saved comm-setting-1 values are printed before this reply.
                         z = mApp.GetCulcString("Communication setting 1 response (MEL-E side)", "rcv_com1") & vbCrLf                                        '通信設定1応答(MEL-E側)
                         z &= mApp.GetCulcString("IP address :", "rcv_com1_ip") & (BakSerBuf(2) * 256 + BakSerBuf(3)).ToString & "."  'IPアドレス
                         z &= (BakSerBuf(4) * 256 + BakSerBuf(5)).ToString & "."
@@ -284,7 +284,7 @@ Public Class fSetting
                         z &= (mSerial.SerBuf(6) * 256 + mSerial.SerBuf(7)).ToString("D3") & "."
                         z &= (mSerial.SerBuf(8) * 256 + mSerial.SerBuf(9)).ToString("D3") & vbCrLf
                     End If
-                Case &H20                                   'センサ信号確認
+                Case mApp.pSys.EC_SENSOR                    'センサ信号確認
                     z = mApp.GetCulcString("Sensor signal check response", "rcv_sens") & vbCrLf                        'センサ信号確認応答
                     ' The axis byte is zero-based, like the index BtnSensorTx_Click sends, so one
                     ' is added to match the 1 to 4 list.
@@ -322,9 +322,9 @@ Public Class fSetting
     ''' </summary>
     Private Sub CommandOut(ln As Integer)
         If rbCOM.Checked Then
-            mApp.pSys.Connect = 0
+            mApp.pSys.Connect = ECON.USB
         Else
-            mApp.pSys.Connect = 1
+            mApp.pSys.Connect = ECON.LAN
         End If
         mFpga.SendCommand(ln)
     End Sub
@@ -363,7 +363,7 @@ Public Class fSetting
         Dim Ips() As String
 
         '接続設定
-        If mApp.pSys.Connect = 0 Then rbCOM.Checked = True Else rbNetwork.Checked = True
+        If mApp.pSys.Connect = ECON.USB Then rbCOM.Checked = True Else rbNetwork.Checked = True
 
         'COMポート番号一覧更新設定
         CommList()
@@ -428,9 +428,9 @@ Public Class fSetting
         sFileRef = New SaveFileDialog
 
         If rbCOM.Checked Then
-            mApp.pSys.Connect = 0
+            mApp.pSys.Connect = ECON.USB
         Else
-            mApp.pSys.Connect = 1
+            mApp.pSys.Connect = ECON.LAN
         End If
         sFileRef.Filter = mApp.GetCulcString("CSV file|*.csv", "dlg_File")
         sFileRef.DefaultExt = "csv"
@@ -469,19 +469,19 @@ Public Class fSetting
         Dim PrsTime As DateTime
 
         If rbCOM.Checked Then
-            mApp.pSys.Connect = 0
+            mApp.pSys.Connect = ECON.USB
         Else
-            mApp.pSys.Connect = 1
+            mApp.pSys.Connect = ECON.LAN
         End If
 
         ' Requests the device clock, then waits at most 2 seconds. melVer is zeroed first, so it
         ' stops early only once this reply sets it.
-        If mApp.TypeMelE = 0 Then
+        If mApp.TypeMelE = mApp.TypeUNO Then
             mApp.melVer = 0
             btnTimeRx.PerformClick()
             pcTime = Now.AddSeconds(2)
             Do
-                If mApp.pSys.Connect = 1 Then mApp.WiFiUnit.openWiFi()
+                If mApp.pSys.Connect = ECON.LAN Then mApp.WiFiUnit.openWiFi()
                 PrsTime = Now
                 If pcTime.Ticks < PrsTime.Ticks Then Exit Do
                 If mApp.melVer <> 0 Then Exit Do
@@ -678,7 +678,7 @@ Public Class fSetting
         mApp.pSys.txBuf(15) = Val(txtYear.Text) Mod 100     '年
         ' The checksum covers the finished buffer, so it must be computed after every field is
         ' written.
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -686,7 +686,7 @@ Public Class fSetting
         mFpga.ClearBuffer(mApp.pSys.txBuf)
         ' &H80 marks a read request. Only the command byte and checksum are sent.
         mApp.pSys.txBuf(0) = mApp.pSys.EC_TIME Or &H80
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -703,7 +703,7 @@ Public Class fSetting
         mApp.pSys.txBuf(11) = ltime.Day                     '日
         mApp.pSys.txBuf(13) = ltime.Month                   '月
         mApp.pSys.txBuf(15) = ltime.Year Mod 100            '年
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -735,18 +735,18 @@ Public Class fSetting
         ' The port is sent big-endian, so 10342 gives byte 18 = 40 and byte 19 = 102.
         mApp.pSys.txBuf(18) = l >> 8                         'ポート番号(MEL-E側) 10342
         mApp.pSys.txBuf(19) = l And &HFF
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
     ''' <summary>
     ''' Both Confirm buttons send the comm-setting-1 read. The comm-setting-2 values then arrive
-    ''' through the read chained in the &amp;H50 case.
+    ''' through the read chained in the EC_COMM1 case.
     ''' </summary>
     Private Sub BtnComm1Rx_Click(sender As Object, e As EventArgs) Handles btnComm1Rx.Click, btnComm2Rx.Click
         mFpga.ClearBuffer(mApp.pSys.txBuf)
         mApp.pSys.txBuf(0) = mApp.pSys.EC_COMM1 Or &H80
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -764,14 +764,14 @@ Public Class fSetting
         mApp.pSys.txBuf(5) = CByte(txtpIp2.Text)
         mApp.pSys.txBuf(7) = CByte(txtpIp3.Text)
         mApp.pSys.txBuf(9) = CByte(txtpIp4.Text)
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
     Private Sub BtnComm2Rx_Click(sender As Object, e As EventArgs)
         '通信設定2読込
         mFpga.ClearBuffer(mApp.pSys.txBuf)
         mApp.pSys.txBuf(0) = mApp.pSys.EC_COMM2 Or &H80
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -781,7 +781,7 @@ Public Class fSetting
         ' Byte 2 carries the replacement flag as 0 or 1, and byte 4 the zero-based axis index.
         mApp.pSys.txBuf(2) = IIf(chkSensor.Checked, 1, 0)
         mApp.pSys.txBuf(4) = cmbAxis.SelectedIndex
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
 
@@ -790,7 +790,7 @@ Public Class fSetting
         mApp.pSys.txBuf(0) = mApp.pSys.EC_SENSOR Or &H80
         ' The read also names the axis, so the reply is for the selected one.
         mApp.pSys.txBuf(4) = cmbAxis.SelectedIndex
-        mApp.pSys.txBuf(22) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
+        mApp.pSys.txBuf(mApp.pSys.TXLENGTH) = mFpga.GetSumCheck(mApp.pSys.txBuf, mApp.pSys.TXLENGTH)
         CommandOut(mApp.TxAELEN)
     End Sub
     Private Sub CmbUpYGraph_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbUpYGraph.SelectedIndexChanged

@@ -575,7 +575,7 @@ Module mApp
     ''' produces, so they read back unchanged.
     ''' </summary>
     Private Sub SetDefaltValue()
-        pSys.Connect = 0
+        pSys.Connect = ECON.USB
         pSys.NumCom = "COM1"
         ConnectIp = "192.168.000.100"
         ConnectPort = "10342"

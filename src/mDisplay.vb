@@ -58,7 +58,7 @@ Module mDisplay
         Dim Timer_Trigger As DateTime = Now.AddMilliseconds(Timer_Interval)
 
         Select Case mApp.pSys.Connect
-            Case 1
+            Case ECON.LAN
                 mApp.WiFiUnit.openWiFi()
             Case Else
                 If sPort.IsOpen Then

@@ -52,7 +52,7 @@ Module mFpga
         ' The receive buffer is emptied so nothing from an earlier reply remains to be parsed.
         Array.Clear(SerBuf, 0, SerBuf.Length)
         Dim i As Integer
-        If mApp.pSys.Connect = 1 Then
+        If mApp.pSys.Connect = ECON.LAN Then
             If pSys.txBuf(0) = pSys.EC_COMM1 OrElse pSys.txBuf(0) = pSys.EC_COMM2 OrElse
             (WiFiUnit.EXPMyPort <> ConnectPort) OrElse (WiFiUnit.EXPSensorPort <> ConnectPort) OrElse (WiFiUnit.EXPSensorIp <> ConnectIp) Then
                 WiFiUnit.EXPMyPort = ConnectPort
@@ -98,10 +98,10 @@ Module mFpga
         End If
 
         ' A wrong header byte is only logged (33 bytes dumped); parsing continues.
-        If SerBuf(0) <> &H70 Then
+        If SerBuf(0) <> pSys.EC_START Then
             Console.Write("Data Err: ")
             Dim j As Integer
-            For j = 0 To 32
+            For j = 0 To RxAELEN - 1
                 Console.Write(SerBuf(j).ToString("X2") + ":")
             Next
             Console.WriteLine()
