@@ -241,10 +241,7 @@ Public Class FMain
 
         ' ES_CONTINUOUS with ES_SYSTEM_REQUIRED keeps the system from sleeping until the state is
         ' reset. FormClosing clears it by passing ES_CONTINUOUS alone.
-        Dim es As System.Int32 = CType( _
-            (EXECUTION_STATE.ES_SYSTEM_REQUIRED Or EXECUTION_STATE.ES_CONTINUOUS), _
-            System.Int32)
-        SetThreadExecutionState(es)
+        SetThreadExecutionState(EXECUTION_STATE.ES_SYSTEM_REQUIRED Or EXECUTION_STATE.ES_CONTINUOUS)
 
         Timer1.Interval = REFRESH_INTERVAL
         Timer1.Enabled = True
@@ -262,10 +259,7 @@ Public Class FMain
         Else
             Timer1.Enabled = False
             mApp.bAppClose = True
-            Dim es As System.Int32 = CType( _
-                EXECUTION_STATE.ES_CONTINUOUS, _
-                System.Int32)
-            SetThreadExecutionState(es)
+            SetThreadExecutionState(EXECUTION_STATE.ES_CONTINUOUS)
             mSerial.SerialPortClose()
             If Not IsNothing(mApp.WiFiUnit) Then
                 mApp.WiFiUnit.closeWiFi()
@@ -564,8 +558,7 @@ Public Class FMain
     Private Sub NudMainThreshold_ValueChanged(sender As Object, e As EventArgs) Handles nudMainThreshold.ValueChanged, nudMainThreshold.Leave
         If IsNothing(mApp.pSys) Then Exit Sub
         mApp.pSys.Threshold = CInt(CType(sender, NumericUpDown).Value)
-        Dim v As Decimal = mApp.pSys.Threshold
-        CType(sender, NumericUpDown).Value = v
+        CType(sender, NumericUpDown).Value = mApp.pSys.Threshold
         sender.text = CType(sender, NumericUpDown).Value.ToString()
     End Sub
 
@@ -591,8 +584,7 @@ Public Class FMain
     Private Sub NudMainApportion_ValueChanged(sender As Object, e As EventArgs) Handles nudMainApportion.ValueChanged, nudMainApportion.Leave
         If IsNothing(mApp.pSys) Then Exit Sub
         mApp.pSys.Apportion = CInt(CType(sender, NumericUpDown).Value)
-        Dim v As Decimal = CDec(mApp.pSys.Apportion.ToString())
-        CType(sender, NumericUpDown).Value = v
+        CType(sender, NumericUpDown).Value = mApp.pSys.Apportion
         sender.text = CType(sender, NumericUpDown).Value.ToString()
     End Sub
 

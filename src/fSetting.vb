@@ -466,7 +466,6 @@ Public Class fSetting
     Private Sub BtnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
 
         Dim pcTime As DateTime
-        Dim PrsTime As DateTime
 
         If rbCOM.Checked Then
             mApp.pSys.Connect = ECON.USB
@@ -482,8 +481,7 @@ Public Class fSetting
             pcTime = Now.AddSeconds(2)
             Do
                 If mApp.pSys.Connect = ECON.LAN Then mApp.WiFiUnit.openWiFi()
-                PrsTime = Now
-                If pcTime.Ticks < PrsTime.Ticks Then Exit Do
+                If pcTime.Ticks < Now.Ticks Then Exit Do
                 If mApp.melVer <> 0 Then Exit Do
             Loop
         End If
@@ -506,7 +504,7 @@ Public Class fSetting
         ' Writing Value back to Text makes the shown number match the accepted value before it is
         ' stored.
         DirectCast(sender, NumericUpDown).Text = DirectCast(sender, NumericUpDown).Value
-        mApp.pSys.MAXVALUE(4) = Val(DirectCast(sender, NumericUpDown).Value)
+        mApp.pSys.MAXVALUE(4) = DirectCast(sender, NumericUpDown).Value
     End Sub
 
     Private Sub CmbCOM_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbCOM.SelectedIndexChanged

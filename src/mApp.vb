@@ -434,8 +434,7 @@ Module mApp
     Public Function GetIpAddr(ipstr As String) As String
         Dim ips As String()
         ips = ipstr.Split(".")
-        GetIpAddr = CInt(ips(0)).ToString("D3") & "." & CInt(ips(1)).ToString("D3") & "." & CInt(ips(2)).ToString("D3") & "." & CInt(ips(3)).ToString("D3")
-        Return GetIpAddr
+        Return CInt(ips(0)).ToString("D3") & "." & CInt(ips(1)).ToString("D3") & "." & CInt(ips(2)).ToString("D3") & "." & CInt(ips(3)).ToString("D3")
     End Function
 
     ''' <summary>

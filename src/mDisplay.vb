@@ -5,15 +5,12 @@ Module mDisplay
     Private Const DOTSIZE As Integer = 4
     Dim lastDrawx(mApp.GRAPH_MAX) As Single
     Dim lastDrawy(mApp.GRAPH_MAX) As Single
-    Dim lastxdmy(mApp.AREA_MAX) As Double
     ''' <summary>
     ''' Sets up both bitmaps and scales, then runs a background reader task and pumps UI messages
     ''' until stopFlag becomes nonzero. On exit it clears fMeasFlag, which ends the reader loop,
     ''' waits for the reader, and writes any buffered CSV text to LastFileName.
     ''' </summary>
     Public Sub DisplayGraph(ByRef pUpper As PictureBox, ByRef pLower As PictureBox)
-        Dim workTime As DateTime
-        Dim tflag As Boolean = False
         mApp.fDatBrk = True
         mApp.datstr = ""
         GCls = New ClsGRAPH
@@ -37,8 +34,6 @@ Module mDisplay
 
         GCls.XPos(0) = 0
         GCls.XPos(1) = 0
-        lastxdmy(0) = 0
-        lastxdmy(1) = 0
 
         GCls.gArea(0).FillRectangle(Brushes.White, 0, 0, GCls.Width, GCls.Height)
         GCls.gArea(1).FillRectangle(Brushes.White, 0, 0, GCls.Width, GCls.Height)
@@ -53,9 +48,6 @@ Module mDisplay
         lastDrawy(1) = -1
         lastDrawy(2) = -1
         lastDrawy(4) = -1
-
-        Dim Timer_Interval As Integer = 100
-        Dim Timer_Trigger As DateTime = Now.AddMilliseconds(Timer_Interval)
 
         Select Case mApp.pSys.Connect
             Case ECON.LAN
@@ -79,7 +71,6 @@ Module mDisplay
         GCls.MeasStartTime = Now
         GCls.TimeOffset = Now.Subtract(Now)
         mApp.fMeasFlag = True
-        workTime = Now.AddMilliseconds(500)
 
         Dim thd As Task = Task.Run(
             Sub()
@@ -100,7 +91,6 @@ Module mDisplay
         ' This blocks the UI thread. DoEvents keeps the form responsive so the stop control can
         ' set stopFlag.
         Do While mApp.stopFlag = 0
-            tflag = False
             Application.DoEvents()
             mApp.fDatBrk = False
         Loop
@@ -216,7 +206,7 @@ Module mDisplay
         Select Case GCls.GraphArea(area, 1)
             Case 4
                 ' Ticks are 100 ns, so dividing by 10000 gives milliseconds.
-                pt = Val(TimeElapsed.Ticks) / 10000
+                pt = TimeElapsed.Ticks / 10000
                 pt = pt Mod smax
                 pt = GCls.Width / smax * pt
                 ' A position left of the last one means the sweep wrapped, so the area is cleared

@@ -38,9 +38,7 @@ Module mFpga
         For i = 1 To blen - 1
             w += (bf(i) And &HFF)
         Next
-        Dim wb As Byte = 0
-        wb = (&HFF - (w And &HFF)) And &HFF
-        GetSumCheck = wb
+        Return (&HFF - (w And &HFF)) And &HFF
     End Function
 
     ''' <summary>
@@ -219,13 +217,13 @@ Module mFpga
     ''' "50".
     ''' </summary>
     Private Function GetGainString(gain As Integer) As String
-        Dim db As Integer = Val(gain And &HF)
+        Dim db As Integer = gain And &HF
         Dim gstr As String = (db * 10).ToString
         Return gstr
     End Function
     Private Function GetHpfString(hpf As Integer) As String
         Dim hstr As String
-        Select Case Val((hpf And &HF0))
+        Select Case hpf And &HF0
             Case &H10
                 hstr = "30"
             Case &H20

@@ -35,7 +35,7 @@ Module mSerial
             sPort.PortName = pSys.NumCom
             ' This rate must match the 115200 checked in SerialPortOpen, otherwise an open port is
             ' closed and reopened on every call.
-            sPort.BaudRate = CInt("115200")
+            sPort.BaudRate = 115200
             sPort.DataBits = 8
             sPort.StopBits = StopBits.One
             sPort.Parity = Parity.None
@@ -51,7 +51,6 @@ Module mSerial
 
     '開く処理
     Public Function SerialPortOpen() As Boolean
-        Dim pv(GRAPH_MAX) As Double
         '2020/12/22 上位から呼ばれるので
         If IsNothing(sPort) Then
             sPort = New SerialPort
