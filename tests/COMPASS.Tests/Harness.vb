@@ -78,7 +78,14 @@ Module Harness
     ''' <summary>Runs act on the first open window of type T, from a timer.</summary>
     Public Sub WhenOpen(Of T As Form)(act As Action(Of T))
         Dim open As Func(Of T) = Function() Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f.Visible)
-        RunWhen(Function() open() IsNot Nothing, Sub() If open() IsNot Nothing Then act(open()))
+        ' As a user's click would, the window is brought to the front first: under Mono, a window
+        ' acted on before it is active may not yet run its modal loop, and ignores its Close.
+        RunWhen(Function()
+                    Dim f As T = open()
+                    If f Is Nothing OrElse Form.ActiveForm Is f Then Return f IsNot Nothing
+                    f.Activate()
+                    Return False
+                End Function, Sub() If open() IsNot Nothing Then act(open()))
     End Sub
 
     ''' <summary>Runs act once cond holds, or when the time is up, from a timer.</summary>
