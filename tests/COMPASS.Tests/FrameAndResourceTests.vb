@@ -47,7 +47,7 @@ Public Class FrameAndResourceTests
     End Sub
 
     <Fact>
-    Public Sub Job6_SerialOpenWithoutPortObjectReportsFailure()
+    Public Sub SerialOpenWithoutPortObjectReportsFailure()
         mSerial.sPort = Nothing
         mApp.pSys.NumCom = "/nonexistent/ttyCOMPASS"
         Using answers As New MessageAnswers()

@@ -1,6 +1,6 @@
 Public Class MainWindowTests
     <Fact>
-    Public Sub Job1_TypeChoiceOpensMainWindow_ExitClosesIt()
+    Public Sub TypeChoiceOpensMainWindow_ExitClosesIt()
         WithMain(Sub(main)
                      Assert.True(main.Visible)
                      Assert.Equal(mApp.TypeQUATTRO, mApp.TypeMelE)
@@ -17,7 +17,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job3_ProbeReplyShapesUnoPanel()
+    Public Sub ProbeReplyShapesUnoPanel()
         WithMain(Sub(main)
                      Assert.NotEqual(0, mApp.melVer)
                      Assert.True(main.nudMainApportion.Visible)
@@ -33,7 +33,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job4_MeasureDrawsFramesCountsTimeAndStopSendsStop()
+    Public Sub MeasureDrawsFramesCountsTimeAndStopSendsStop()
         WithMain(Sub(main)
                      Using answers As New MessageAnswers(), log As New ConsoleLog()
                          Measure(main, Function() main.lblElapsedTime.Text <> "0 00:00:00")
@@ -56,7 +56,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job5_SaveWritesCsvUnderIpDateAxis()
+    Public Sub SaveWritesCsvUnderIpDateAxis()
         Dim dir As String = WithMain(Sub(main)
                                          main.chkDataSave.Checked = True
                                          Measure(main, Function() mFpga.fFileDate <> mApp.LANSTARTTIME AndAlso mApp.fLineCt >= 3)
@@ -72,7 +72,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job7_PanelSettingsGoIntoStartCommand()
+    Public Sub PanelSettingsGoIntoStartCommand()
         Dim dir As String = WithMain(Sub(main)
                                          main.cmbMainGain.SelectedIndex = 3
                                          main.cmbMainHpf.SelectedIndex = 2
@@ -94,7 +94,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job15_ManualBesideExecutableOrE101()
+    Public Sub ManualBesideExecutableOrE101()
         Dim manual As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(FMain).Assembly.CodeBase).LocalPath), "COMPASS_UserManual.pdf")
         Assert.StartsWith("%PDF", File.ReadAllText(manual))
         WithMain(Sub(main)
@@ -108,7 +108,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job16_VersionDialogShowsVersionAndClosesOnClick()
+    Public Sub VersionDialogShowsVersionAndClosesOnClick()
         Dim shown As String = Nothing
         WithMain(Sub(main)
                      WhenOpen(Of fVersion)(Sub(v)
@@ -123,7 +123,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job17_ExitRefusedWhileMeasuring()
+    Public Sub ExitRefusedWhileMeasuring()
         PrepareSettings()
         Dim main As FMain = StartMain()
         Dim stillOpen As Boolean

@@ -1,6 +1,6 @@
 Public Class SettingsDialogTests
     <Fact>
-    Public Sub Job8_MaximaClampedAndMainGraphLabelsFollow()
+    Public Sub MaximaClampedAndMainGraphLabelsFollow()
         Dim ports As Integer
         WithMain(Sub(main)
                      InSettings(main, Sub(s)
@@ -21,7 +21,7 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
-    Public Sub Job10_DeviceClockWrittenAndConfirmed()
+    Public Sub DeviceClockWrittenAndConfirmed()
         WithMain(Sub(main) InSettings(main, Sub(s)
                                                 s.btnPcTime.PerformClick()
                                                 Assert.True(WaitFor(Function() s.txtRxLog.Text.Contains(Now.ToString("yyyy/MM/dd"))))
@@ -41,7 +41,7 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
-    Public Sub Job11_CommunicationSettingsWrittenWithConfirmationAndReadBack()
+    Public Sub CommunicationSettingsWrittenWithConfirmationAndReadBack()
         ' The confirmation offers Cancel, and Cancel sends nothing.
         Dim cancelShown As Boolean
         WithMain(Sub(main) InSettings(main, Sub(s)
@@ -77,7 +77,7 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
-    Public Sub Job12_SensorSignalCheckInLog()
+    Public Sub SensorSignalCheckInLog()
         WithMain(Sub(main) InSettings(main, Sub(s)
                                                 s.cmbAxis.SelectedIndex = 2
                                                 s.btnSensorTx.PerformClick()
@@ -94,7 +94,7 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
-    Public Sub Job13_LogCopiedToClipboardUnlessEmpty()
+    Public Sub LogCopiedToClipboardUnlessEmpty()
         Using answers As New MessageAnswers()
             WithMain(Sub(main) InSettings(main, Sub(s)
                                                     s.btnClip.PerformClick()
@@ -109,7 +109,7 @@ Public Class SettingsDialogTests
     End Sub
 
     <Fact>
-    Public Sub Job14_CloseReadsDeviceClockAndReloadsPanel()
+    Public Sub CloseReadsDeviceClockAndReloadsPanel()
         WithMain(Sub(main)
                      Using log As New ConsoleLog()
                          InSettings(main, Sub(s)

@@ -13,7 +13,7 @@ Public Class SettingsFileTests
     End Function
 
     <Fact>
-    Public Sub Job2_FirstStartWritesDefaults_LaterStartsRead_BadFileIsReset()
+    Public Sub FirstStartWritesDefaults_LaterStartsRead_BadFileIsReset()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "compass-" & Guid.NewGuid().ToString("N"))
         Dim file As String = StartIn(dir)
         Dim lines As String() = IO.File.ReadAllLines(file)
@@ -36,7 +36,7 @@ Public Class SettingsFileTests
     End Sub
 
     <Fact>
-    Public Sub Job9_SettingsSavedAndReadBackUnderJapaneseKeys()
+    Public Sub SettingsSavedAndReadBackUnderJapaneseKeys()
         Dim dir As String = Path.Combine(Path.GetTempPath(), "compass-" & Guid.NewGuid().ToString("N"))
         Dim file As String = StartIn(dir)
         Dim saved As String = Path.Combine(dir, "saved.csv")
