@@ -142,10 +142,13 @@ Public Class fSetting
     End Sub
 
     ''' <summary>
-    ''' Stops polling however the form is closed.
+    ''' Stops polling however the form is closed. The handler is detached as well: under Mono an
+    ''' Activated can still arrive after the close and start the timer again, and a closed dialog's
+    ''' timer would then take the replies meant for the next one.
     ''' </summary>
     Private Sub FSetting_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         tNowTimer.Enabled = False
+        RemoveHandler tNowTimer.Tick, AddressOf TNowTimer_Tick
     End Sub
 
     Private Sub TNowTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)

@@ -112,9 +112,9 @@ Module Harness
         Return True
     End Function
 
-    ''' <summary>Raises a control's event as the user's action would (OnLeave, OnMouseDown, ...).</summary>
+    ''' <summary>Raises a control's event as the user's action or the window manager would (OnLeave, OnActivated, ...).</summary>
     Public Sub Raise(c As Control, onEvent As String, e As EventArgs)
-        GetType(Control).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
+        c.GetType().GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {e})
     End Sub
 
     ''' <summary>Sets a text box as the user types it, then leaves it.</summary>

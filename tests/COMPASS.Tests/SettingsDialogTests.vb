@@ -110,9 +110,11 @@ Public Class SettingsDialogTests
 
     <Fact>
     Public Sub CloseReadsDeviceClockAndReloadsPanel()
+        Dim closed As fSetting = Nothing
         WithMain(Sub(main)
                      Using log As New ConsoleLog()
                          InSettings(main, Sub(s)
+                                              closed = s
                                               mApp.melVer = 0
                                               mApp.pSys.TxInterval = 5
                                           End Sub)
@@ -121,6 +123,12 @@ Public Class SettingsDialogTests
                      Assert.NotEqual(0, mApp.melVer)
                      Assert.Empty(Application.OpenForms.OfType(Of fSetting)())
                      Assert.Equal(5, main.cmbMainInterval.SelectedIndex)
+                     ' An activation that reaches the closed dialog late, as under Mono, does not
+                     ' let it take the replies meant for the next one.
+                     Raise(closed, "OnActivated", EventArgs.Empty)
+                     closed.txtRxLog.Clear()
+                     mFpga.SendCommand(mApp.TxAELEN)
+                     Assert.False(WaitFor(Function() closed.txtRxLog.Text <> "", 1))
                  End Sub)
     End Sub
 End Class
