@@ -69,7 +69,6 @@ Public Class clsWiFi
                     Val(csp(0)).ToString & "." & Val(csp(1)).ToString & "." & Val(csp(2)).ToString & "." & Val(csp(3)).ToString
 
                 ipc.Send(bbyte, len, destIP, Integer.Parse(mApp.ConnectPort))  'UDP送信
-                ipc.Close()
             End Using
         Catch ex As Exception
             Console.WriteLine("LanSendStatus" + ex.Message())
